@@ -15,6 +15,7 @@ Partial Class Form1
   End Sub
 
   'Required by the Windows Form Designer
+  Private components As System.ComponentModel.IContainer
 
   'NOTE: The following procedure is required by the Windows Form Designer
   'It can be modified using the Windows Form Designer.  
@@ -90,6 +91,8 @@ Partial Class Form1
   End Sub
   Friend WithEvents Button1 As System.Windows.Forms.Button
   Friend WithEvents TextBox1 As System.Windows.Forms.TextBox
+  Friend WithEvents Label1 As System.Windows.Forms.Label
+  Friend WithEvents Label2 As System.Windows.Forms.Label
   Friend WithEvents statusLabel As System.Windows.Forms.Label
 
 End Class

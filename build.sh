@@ -1,0 +1,14 @@
+#!/bin/bash
+# Builds the three programs, the stand-ins and the tests into out/. With "test", then runs each
+# test assembly under Xvfb and fails when any test fails.
+set -e
+cd "$(dirname "$0")"
+dotnet build VBSAMPLE.slnx
+if [ "$1" = test ]; then
+  runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.22.0/tools/nunit3-console.exe
+  failed=0
+  for tests in out/*.Tests.dll; do
+    xvfb-run -a mono "$runner" "$tests" --inprocess --work=out || failed=1
+  done
+  exit $failed
+fi
