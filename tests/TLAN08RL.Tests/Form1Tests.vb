@@ -1,0 +1,152 @@
+Imports System.Net
+Imports System.Net.Sockets
+Imports System.Threading
+Imports NUnit.Framework
+
+' Each job of the relay-board client, through Form1 and TLAN08RL, against the board stand-in
+' started in this process on a free port of 127.0.0.1.
+Public Class Form1Tests
+    Private Shared port As Integer
+    Private form As VBSAMPLE.Form1
+
+    <OneTimeSetUp>
+    Public Sub StartBoard()
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        port = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+        Dim board As New Thread(Sub() RelayBoard.RelayBoard.Main({CStr(port)})) With {.IsBackground = True}
+        board.Start()
+        WaitFor(Function() CanConnect())
+    End Sub
+
+    <SetUp>
+    Public Sub ShowForm()
+        form = New VBSAMPLE.Form1()
+        form.Show()
+        form.IP.Text = "127.0.0.1"
+        form.PORT.Text = CStr(port)
+    End Sub
+
+    <TearDown>
+    Public Sub CloseForm()
+        form.Close()
+    End Sub
+
+    <Test>
+    Public Sub OpenConnectsAndSwitchesTheButtons()
+        form.btnOpen.PerformClick()
+        Assert.IsFalse(form.btnOpen.Enabled)
+        Assert.IsTrue(form.btnClose.Enabled And form.btnSend.Enabled And form.btnSet.Enabled And form.Timer1.Enabled)
+    End Sub
+
+    <Test>
+    Public Sub OpenRefusesAWrongAddressPortOrBoardAndCanBeTriedAgain()
+        For Each wrong As String() In {({"1.2.x", CStr(port)}), ({"127.0.0.1", "70000"}), ({"127.0.0.1", CStr(FreePort())})}
+            form.IP.Text = wrong(0)
+            form.PORT.Text = wrong(1)
+            CloseNextBox()
+            form.btnOpen.PerformClick()
+            Assert.IsTrue(form.btnOpen.Enabled, String.Join(":", wrong))
+            Assert.IsFalse(form.btnClose.Enabled Or form.btnSend.Enabled Or form.btnSet.Enabled Or form.Timer1.Enabled)
+        Next
+        form.IP.Text = "127.0.0.1"
+        form.PORT.Text = CStr(port)
+        form.btnOpen.PerformClick()
+        Assert.IsTrue(form.btnClose.Enabled)
+    End Sub
+
+    <Test>
+    Public Sub SetSendsTheCheckedChannelsAndShowsItOnTopOfTx()
+        form.btnOpen.PerformClick()
+        form.tx.Text = "earlier" & vbCrLf
+        form.CH0_EN.Checked = True
+        form.CH3_EN.Checked = True
+        form.btnSet.PerformClick()
+        Assert.AreEqual("set contacts 9" & vbCrLf & "earlier" & vbCrLf, form.tx.Text)
+        WaitFor(Function() form.rx.Text <> "")
+        Assert.AreEqual("OK" & vbCrLf, form.rx.Text)
+    End Sub
+
+    <Test>
+    Public Sub SendAndEnterSendTheDirectInput()
+        form.btnOpen.PerformClick()
+        form.directInput.Text = "get contacts"
+        form.btnSend.PerformClick()
+        Assert.AreEqual("get contacts" & vbCrLf, form.tx.Text)
+        form.directInput.Text = "nonsense"
+        ' The key as the text box raises it for a pressed Enter.
+        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
+            Invoke(form.directInput, {New KeyPressEventArgs(ControlChars.Cr)})
+        WaitFor(Function() form.rx.Lines.Length > 2)
+        Assert.AreEqual("nonsense" & vbCrLf & "get contacts" & vbCrLf, form.tx.Text)
+        Assert.AreEqual("ERROR", form.rx.Lines(0))
+    End Sub
+
+    <Test>
+    Public Sub TimerPutsEachReplyOnTopOfRx()
+        form.btnOpen.PerformClick()
+        form.CH0_EN.Checked = True
+        form.CH3_EN.Checked = True
+        form.btnSet.PerformClick()
+        form.directInput.Text = "get contacts"
+        form.btnSend.PerformClick()
+        WaitFor(Function() form.rx.Lines.Length > 2)
+        Assert.AreEqual({"9", "OK", ""}, form.rx.Lines)
+    End Sub
+
+    <Test>
+    Public Sub CloseAndClosingTheWindowFreeTheBoardForTheNextOpen()
+        form.btnOpen.PerformClick()
+        form.btnClose.PerformClick()
+        Assert.IsTrue(form.btnOpen.Enabled)
+        Assert.IsFalse(form.btnClose.Enabled Or form.btnSend.Enabled Or form.btnSet.Enabled Or form.Timer1.Enabled)
+        form.btnOpen.PerformClick()
+        form.Close()
+        Assert.IsFalse(form.Timer1.Enabled)
+        ShowForm()
+        form.btnOpen.PerformClick()
+        Assert.IsTrue(form.btnClose.Enabled)
+    End Sub
+
+    Private Shared Function FreePort() As Integer
+        Dim probe As New TcpListener(IPAddress.Loopback, 0)
+        probe.Start()
+        FreePort = CType(probe.LocalEndpoint, IPEndPoint).Port
+        probe.Stop()
+    End Function
+
+    ' Closes the next message box that opens, as a user would click OK.
+    Private Sub CloseNextBox()
+        Dim timer As New Windows.Forms.Timer() With {.Interval = 100}
+        AddHandler timer.Tick, Sub()
+                                   For Each open As Form In Application.OpenForms
+                                       If open IsNot form Then
+                                           timer.Stop()
+                                           open.Close()
+                                           Exit For
+                                       End If
+                                   Next
+                               End Sub
+        timer.Start()
+    End Sub
+
+    Private Shared Function CanConnect() As Boolean
+        Try
+            Using client As New TcpClient("127.0.0.1", port)
+            End Using
+            Return True
+        Catch ex As SocketException
+            Return False
+        End Try
+    End Function
+
+    ' Runs the message loop, as the program would between events, until condition holds.
+    Private Shared Sub WaitFor(condition As Func(Of Boolean))
+        Dim limit As DateTime = DateTime.Now.AddSeconds(10)
+        While Not condition() AndAlso DateTime.Now < limit
+            Application.DoEvents()
+            Thread.Sleep(20)
+        End While
+    End Sub
+End Class
