@@ -4,6 +4,8 @@
 set -e
 cd "$(dirname "$0")"
 dotnet build VBSAMPLE.slnx
+gcc -shared -fPIC -o out/libNATOC.so stubs/NATOC/NATOC.c -lm
+cp out/libNATOC.so out/libwinmm.so
 if [ "$1" = test ]; then
   runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.22.0/tools/nunit3-console.exe
   failed=0

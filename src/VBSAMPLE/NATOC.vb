@@ -13,7 +13,7 @@ Module NATOC
 	''' <summary>
 	''' Declare without Ansi, Unicode or Auto marshals this string as ANSI.
 	''' </summary>
-	Declare Function ExecProgram Lib "NATOC.dll" Alias "ExecProgram" (ByRef program As String, ByVal wait_done As Short) As Short
+	Declare Function ExecProgram Lib "NATOC.dll" Alias "ExecProgram" (ByVal program As String, ByVal wait_done As Short) As Short
 	
 	'プログラムNATOC部で使用するマクロ定数定義
 	'*************************************************************
