@@ -1,6 +1,6 @@
 #!/bin/bash
 # Builds the three programs, the stand-ins and the tests into out/. With "test", then runs each
-# test assembly under Xvfb and fails when any test fails.
+# test assembly under Xvfb and fails when any test fails (or hangs).
 set -e
 cd "$(dirname "$0")"
 dotnet build VBSAMPLE.slnx
@@ -10,7 +10,7 @@ if [ "$1" = test ]; then
   runner=${NUGET_PACKAGES:-$HOME/.nuget/packages}/nunit.consolerunner/3.22.0/tools/nunit3-console.exe
   failed=0
   for tests in out/*.Tests.dll; do
-    xvfb-run -a mono "$runner" "$tests" --inprocess --work=out || failed=1
+    timeout 900 xvfb-run -a mono "$runner" "$tests" --inprocess --work=out || failed=1
   done
   exit $failed
 fi

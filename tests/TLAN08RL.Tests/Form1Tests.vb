@@ -11,10 +11,7 @@ Public Class Form1Tests
 
     <OneTimeSetUp>
     Public Sub StartBoard()
-        Dim probe As New TcpListener(IPAddress.Loopback, 0)
-        probe.Start()
-        port = CType(probe.LocalEndpoint, IPEndPoint).Port
-        probe.Stop()
+        port = FreePort()
         Dim board As New Thread(Sub() RelayBoard.RelayBoard.Main({CStr(port)})) With {.IsBackground = True}
         board.Start()
         WaitFor(Function() CanConnect())
@@ -75,12 +72,15 @@ Public Class Form1Tests
         form.btnSend.PerformClick()
         Assert.AreEqual("get contacts" & vbCrLf, form.tx.Text)
         form.directInput.Text = "nonsense"
-        ' The key as the text box raises it for a pressed Enter.
-        GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).
-            Invoke(form.directInput, {New KeyPressEventArgs(ControlChars.Cr)})
+        ' A key as the text box raises it when pressed: Enter sends, any other key does not.
+        Dim onKeyPress As Reflection.MethodInfo =
+            GetType(Control).GetMethod("OnKeyPress", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        onKeyPress.Invoke(form.directInput, {New KeyPressEventArgs(ControlChars.Cr)})
         WaitFor(Function() form.rx.Lines.Length > 2)
         Assert.AreEqual("nonsense" & vbCrLf & "get contacts" & vbCrLf, form.tx.Text)
         Assert.AreEqual("ERROR", form.rx.Lines(0))
+        onKeyPress.Invoke(form.directInput, {New KeyPressEventArgs("x"c)})
+        Assert.AreEqual("nonsense" & vbCrLf & "get contacts" & vbCrLf, form.tx.Text)
     End Sub
 
     <Test>
@@ -105,6 +105,7 @@ Public Class Form1Tests
         form.Close()
         Assert.IsFalse(form.Timer1.Enabled)
         ShowForm()
+        CloseNextBox() ' a board still held by the closed window would give an error box
         form.btnOpen.PerformClick()
         Assert.IsTrue(form.btnClose.Enabled)
     End Sub
@@ -118,17 +119,15 @@ Public Class Form1Tests
 
     ' Closes the next message box that opens, as a user would click OK.
     Private Sub CloseNextBox()
-        Dim timer As New Windows.Forms.Timer() With {.Interval = 100}
-        AddHandler timer.Tick, Sub()
-                                   For Each open As Form In Application.OpenForms
-                                       If open IsNot form Then
-                                           timer.Stop()
-                                           open.Close()
-                                           Exit For
-                                       End If
-                                   Next
-                               End Sub
-        timer.Start()
+        Every(100, Function()
+                       For Each open As Form In Application.OpenForms
+                           If open IsNot form Then
+                               open.Close()
+                               Return True
+                           End If
+                       Next
+                       Return False
+                   End Function)
     End Sub
 
     Private Shared Function CanConnect() As Boolean
@@ -140,13 +139,4 @@ Public Class Form1Tests
             Return False
         End Try
     End Function
-
-    ' Runs the message loop, as the program would between events, until condition holds.
-    Private Shared Sub WaitFor(condition As Func(Of Boolean))
-        Dim limit As DateTime = DateTime.Now.AddSeconds(10)
-        While Not condition() AndAlso DateTime.Now < limit
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
-    End Sub
 End Class

@@ -1,5 +1,4 @@
 Imports System.IO
-Imports System.Threading
 Imports NUnit.Framework
 Imports VBSAMPLE.NATOC
 
@@ -67,7 +66,10 @@ Public Class VBSampleFormTests
     Public Sub StopEndsTheApplicationProgramAtEndTest()
         ShowForm(True)
         Dim watch As Stopwatch = Stopwatch.StartNew()
-        After(1000, Sub() form.Command3.PerformClick())
+        Every(1000, Function()
+                        form.Command3.PerformClick()
+                        Return True
+                    End Function)
         form.Command2.PerformClick()
         Assert.Less(watch.ElapsedMilliseconds, 4000)
         Assert.IsFalse(form.DoAuto)
@@ -117,7 +119,7 @@ Public Class VBSampleFormTests
 
     ' Once the file dialog is open, types fileName into its file name box and clicks the button.
     Private Shared Sub AnswerFileDialog(button As String, fileName As String)
-        After(500, Sub()
+        Every(500, Function()
                        For Each dialog As Form In Application.OpenForms
                            For Each item As Control In dialog.Controls
                                If item.GetType() Is GetType(ComboBox) AndAlso CType(item, ComboBox).DropDownStyle = ComboBoxStyle.DropDown Then
@@ -127,33 +129,15 @@ Public Class VBSampleFormTests
                            For Each item As Control In dialog.Controls
                                If TypeOf item Is Button AndAlso item.Text = button Then
                                    CType(item, Button).PerformClick()
-                                   Exit Sub
+                                   Return True
                                End If
                            Next
                        Next
-                   End Sub)
-    End Sub
-
-    ' Runs action once, after delay ms, from the message loop.
-    Private Shared Sub After(delay As Integer, action As Action)
-        Dim timer As New Windows.Forms.Timer() With {.Interval = delay}
-        AddHandler timer.Tick, Sub()
-                                   timer.Stop()
-                                   action()
-                               End Sub
-        timer.Start()
+                       Return False
+                   End Function)
     End Sub
 
     Private Shared Sub Pump(milliseconds As Integer)
         WaitFor(Function() False, milliseconds)
-    End Sub
-
-    ' Runs the message loop, as the program would between events, until condition holds.
-    Private Shared Sub WaitFor(condition As Func(Of Boolean), Optional milliseconds As Integer = 10000)
-        Dim watch As Stopwatch = Stopwatch.StartNew()
-        While Not condition() AndAlso watch.ElapsedMilliseconds < milliseconds
-            Application.DoEvents()
-            Thread.Sleep(20)
-        End While
     End Sub
 End Class
