@@ -91,10 +91,8 @@ Public Class Column
             If DataFormat = COLDATAFORMAT.TextAndNumeric AndAlso Not TextAndNumericSetAlwaysAsText AndAlso
                Double.TryParse(CStr(value), NumberStyles.Float, CultureInfo.InvariantCulture, number) Then
                 Values.Add(number)
-            ElseIf DataFormat = COLDATAFORMAT.TextAndNumeric Then
-                Values.Add(CStr(value))
             Else
-                Values.Add(value)
+                Values.Add(CStr(value))
             End If
         Next
     End Sub
