@@ -42,6 +42,7 @@ Partial Friend Class VBSampleForm
         'オプションボタン操作処理
         Option1.Enabled = False 'アプリケーション側プログラムボタンを使用不能に
         Option2.Enabled = False '本体側プログラムボタンを使用不能に
+        Option3.Enabled = False '新規プログラムボタンを使用不能に
         '選択されたプログラムボタンによって動作判定
         If Option2.Checked Then
             '「本体側プログラム」ボタンが選択されている場合
@@ -201,6 +202,7 @@ EndTest:
                 Me.Command3.Enabled = ((cstatus And 128) <> 0) 'テスト中フラグがオンならば「テスト停止」ボタンが使用可能
                 Me.Option1.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならばアプリケーション側プログラムボタンが使用可能
                 Me.Option2.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならば本体側プログラムボタンが使用可能
+                Me.Option3.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならば新規プログラムボタンが使用可能
             End If
         End If
 

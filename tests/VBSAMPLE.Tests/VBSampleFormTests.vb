@@ -42,13 +42,13 @@ Public Class VBSampleFormTests
         ControlNATOC(SDK_AUTO_START)
         WaitFor(Function() form.PositionX.Text <> "0" And form.Control(2).Checked)
         Assert.IsTrue(form.Control(0).Checked And form.Control(1).Checked And form.Command3.Enabled)
-        Assert.IsFalse(form.Command2.Enabled Or form.Option1.Enabled Or form.Option2.Enabled)
+        Assert.IsFalse(form.Command2.Enabled Or form.Option1.Enabled Or form.Option2.Enabled Or form.Option3.Enabled)
 
         ControlLayout(LAYOUT_TRAIN_STOP)
         ControlNATOC(SDK_AUTO_STOP)
         WaitFor(Function() form.Command2.Enabled)
         Assert.IsFalse(form.Control(0).Checked Or form.Command3.Enabled)
-        Assert.IsTrue(form.Option1.Enabled And form.Option2.Enabled)
+        Assert.IsTrue(form.Option1.Enabled And form.Option2.Enabled And form.Option3.Enabled)
     End Sub
 
     <Test>
@@ -67,6 +67,8 @@ Public Class VBSampleFormTests
         ShowForm(True)
         Dim watch As Stopwatch = Stopwatch.StartNew()
         Every(1000, Function()
+                        ' The user picks the file program, if its button lets them, then clicks Stop.
+                        If form.Option3.Enabled Then form.Option3.Checked = True
                         form.Command3.PerformClick()
                         Return True
                     End Function)
@@ -75,6 +77,7 @@ Public Class VBSampleFormTests
         Assert.IsFalse(form.DoAuto)
         WaitFor(Function() form.Command2.Enabled)
         Assert.IsFalse(form.Command3.Enabled)
+        Assert.IsTrue(form.Option3.Enabled)
     End Sub
 
     <Test>
