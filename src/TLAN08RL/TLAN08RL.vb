@@ -136,9 +136,9 @@ Class TLAN08RL
             End Try
             Dim str As String
             str = Encoding.GetEncoding("US-ASCII").GetString(rcvBytes)
-            ' Works only because the buffer is zeroed each pass, so the first NUL marks the end of
-            ' the received bytes.
-            str = str.Substring(0, str.IndexOf(vbNullChar))
+            ' The buffer is zeroed each pass, so the first NUL marks the end of the received bytes.
+            ' A full buffer has no NUL and is taken whole.
+            str = str.Split(vbNullChar)(0)
 
             If rcvSize <> Nothing Then
                 'add to recieve buffer

@@ -93,6 +93,13 @@ Public Class Form1Tests
         form.btnSend.PerformClick()
         WaitFor(Function() form.rx.Lines.Length > 2)
         Assert.AreEqual({"9", "OK", ""}, form.rx.Lines)
+
+        ' 1,000 commands in one send: their replies come faster than they are read and fill the
+        ' receive buffer.
+        form.directInput.Text = String.Join(vbCrLf, Enumerable.Repeat("nonsense", 1000))
+        form.btnSend.PerformClick()
+        WaitFor(Function() form.rx.Lines.Length > 1002)
+        Assert.AreEqual(1000, form.rx.Lines.Count(Function(line) line = "ERROR"))
     End Sub
 
     <Test>
