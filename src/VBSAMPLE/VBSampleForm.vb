@@ -47,7 +47,7 @@ Partial Friend Class VBSampleForm
         If Option2.Checked Then
             '「本体側プログラム」ボタンが選択されている場合
             'NATOCコントロールの実行
-            ret = ControlNATOC(11)
+            ret = ControlNATOC(NATOC_AUTO_START)
             ' A device-side program keeps running after this handler returns, so no end command is
             ' sent. Only a negative result falls through to EndTest.
             If ret >= 0 Then Exit Sub
@@ -69,32 +69,32 @@ Partial Friend Class VBSampleForm
             ''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''''
             DoAuto = True
             'メイン部分
-            ret = ControlNATOC(1)
+            ret = ControlNATOC(SDK_AUTO_START)
             If ret < 0 Then GoTo EndTest
-            ret = ControlLayout(4)
+            ret = ControlLayout(LAYOUT_POINT1_BRANCH)
             If ret < 0 Then GoTo EndTest
-            ret = ControlLayout(1)
+            ret = ControlLayout(LAYOUT_TRAIN_FORWARD)
             If ret < 0 Then GoTo EndTest
-            ret = ControlSound(3, 1)
+            ret = ControlSound(SOUND_INIT_OVERLAP, 1)
             If ret < 0 Then GoTo EndTest
             ' WaitTime returns False only when DoAuto was cleared, so Stop ends the script here.
             If WaitTime(5000) = False Then GoTo EndTest '待ち時間調整
-            ret = ControlSound(2, 2)
+            ret = ControlSound(SOUND_PLAY_LOOP, 2)
             If ret < 0 Then GoTo EndTest
-            ret = ControlLayout(3)
+            ret = ControlLayout(LAYOUT_POINT1_THROUGH)
             If ret < 0 Then GoTo EndTest
-            ret = ControlLayout(2)
+            ret = ControlLayout(LAYOUT_TRAIN_BACKWARD)
             If ret < 0 Then GoTo EndTest
             '３周するまで待つ
             If CheckTrainLoop(3) = False Then GoTo EndTest '周回の確認
-            ret = ControlSound(1, 1)
+            ret = ControlSound(SOUND_PLAY_START, 1)
             If ret < 0 Then GoTo EndTest
-            ret = ControlLayout(4)
+            ret = ControlLayout(LAYOUT_POINT1_BRANCH)
             If ret < 0 Then GoTo EndTest
             If CheckTrainPosition(376, 222, 32) = False Then GoTo EndTest '座標の確認
-            ret = ControlLayout(0)
+            ret = ControlLayout(LAYOUT_TRAIN_STOP)
             If ret < 0 Then GoTo EndTest
-            ret = ControlSound(0, 2)
+            ret = ControlSound(SOUND_PLAY_STOP, 2)
             If ret < 0 Then GoTo EndTest
             If WaitTime(5000) = False Then GoTo EndTest '待ち時間を調整
             DoAuto = False
@@ -103,7 +103,7 @@ Partial Friend Class VBSampleForm
 ' the device-side start fails.
 EndTest:
         '終了コマンドを発行
-        ret = ControlNATOC(0)
+        ret = ControlNATOC(SDK_AUTO_STOP)
     End Sub
 	
 	
@@ -115,9 +115,9 @@ EndTest:
         
         '動作を停止する
         If Option2.Checked Or Option3.Checked Then
-            ' Device-side and file programs are stopped with command 10. The application-side
+            ' Device-side and file programs are stopped with NATOC_AUTO_STOP. The application-side
             ' script is stopped by clearing DoAuto, which every wait loop polls.
-            ret = ControlNATOC(10)
+            ret = ControlNATOC(NATOC_AUTO_STOP)
         Else
             DoAuto = False
         End If
@@ -171,38 +171,38 @@ EndTest:
         ret = GetControlStatus(cstatus)
         If ret = 0 Then
             '自車制御ステータスが正常に得られているとき
-            If (cstatus And 2) = 0 Then
+            If (cstatus And CONTROL_STATUS_START) = 0 Then
                 ' 運転中チェックボックスをオフにする
                 Me.Control(0).CheckState = System.Windows.Forms.CheckState.Unchecked
             Else
                 ' 運転中チェックボックスをオンにする
                 Me.Control(0).CheckState = System.Windows.Forms.CheckState.Checked
             End If
-            If (cstatus And 4) = 0 Then
+            If (cstatus And CONTROL_STATUS_DIRECT) = 0 Then
                 ' 進行方向チェックボックスをオフにする
                 Me.Control(1).CheckState = System.Windows.Forms.CheckState.Unchecked
             Else
                 ' 進行方向チェックボックスをオンにする
                 Me.Control(1).CheckState = System.Windows.Forms.CheckState.Checked
             End If
-            If (cstatus And 8) = 0 Then
+            If (cstatus And CONTROL_STATUS_POINT1) = 0 Then
                 ' ポイントチェックボックスをオフにする
                 Me.Control(2).CheckState = System.Windows.Forms.CheckState.Unchecked
             Else
                 ' ポイントチェックボックスをオンにする
                 Me.Control(2).CheckState = System.Windows.Forms.CheckState.Checked
             End If
-            ' Bit 128 of the status is the running-test flag. The buttons are only rewritten when
+            ' CONTROL_STATUS_AUTO is the running-test flag. The buttons are only rewritten when
             ' they disagree with it, so a test that ends on the device side enables "テスト開始" again
             ' on the next tick.
-            If ((((cstatus And 128) = 0) And Me.Command3.Enabled) Or (((cstatus And 128) <> 0) And Me.Command2.Enabled)) Then
+            If ((((cstatus And CONTROL_STATUS_AUTO) = 0) And Me.Command3.Enabled) Or (((cstatus And CONTROL_STATUS_AUTO) <> 0) And Me.Command2.Enabled)) Then
                 'テスト中でない かつ 「テスト停止」ボタンが使用可能な場合
                 'またはテスト中フラグがオン かつ 「テスト開始」ボタンが使用可能な場合
-                Me.Command2.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならば「テスト開始」ボタンが使用可能
-                Me.Command3.Enabled = ((cstatus And 128) <> 0) 'テスト中フラグがオンならば「テスト停止」ボタンが使用可能
-                Me.Option1.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならばアプリケーション側プログラムボタンが使用可能
-                Me.Option2.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならば本体側プログラムボタンが使用可能
-                Me.Option3.Enabled = ((cstatus And 128) = 0) 'テスト中フラグがオフならば新規プログラムボタンが使用可能
+                Me.Command2.Enabled = ((cstatus And CONTROL_STATUS_AUTO) = 0) 'テスト中フラグがオフならば「テスト開始」ボタンが使用可能
+                Me.Command3.Enabled = ((cstatus And CONTROL_STATUS_AUTO) <> 0) 'テスト中フラグがオンならば「テスト停止」ボタンが使用可能
+                Me.Option1.Enabled = ((cstatus And CONTROL_STATUS_AUTO) = 0) 'テスト中フラグがオフならばアプリケーション側プログラムボタンが使用可能
+                Me.Option2.Enabled = ((cstatus And CONTROL_STATUS_AUTO) = 0) 'テスト中フラグがオフならば本体側プログラムボタンが使用可能
+                Me.Option3.Enabled = ((cstatus And CONTROL_STATUS_AUTO) = 0) 'テスト中フラグがオフならば新規プログラムボタンが使用可能
             End If
         End If
 
