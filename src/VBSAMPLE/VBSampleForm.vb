@@ -147,24 +147,16 @@ EndTest:
         Dim Angle As Short
         Dim LoopCount As Short
         Dim cstatus As Short
-        Dim Xbuf As String
-        Dim Ybuf As String
-        Dim LoopCountbuf As String
-        Dim Anglebuf As String
 
         '座標情報の取得
         ret = GetTrainPosition(X, Y, LoopCount, Angle)
         ' On a failed read the boxes keep their last values.
         If ret = 0 Then
             '自車情報が正常に得られているとき
-            Xbuf = CStr(X) 'X座標を出力する文字列へ
-            Ybuf = CStr(Y) 'Y座標を出力する文字列へ
-            LoopCountbuf = CStr(LoopCount) '周回数を出力する文字列へ
-            Anglebuf = CStr(Angle) '角度を出力する文字列へ
-            Me.PositionX.Text = Xbuf 'X座標出力
-            Me.PositionY.Text = Ybuf 'Y座標出力
-            Me.LoopCount.Text = LoopCountbuf '周回数出力
-            Me.Angle.Text = Anglebuf '角度出力
+            Me.PositionX.Text = CStr(X) 'X座標出力
+            Me.PositionY.Text = CStr(Y) 'Y座標出力
+            Me.LoopCount.Text = CStr(LoopCount) '周回数出力
+            Me.Angle.Text = CStr(Angle) '角度出力
         End If
 
         '制御ステータスの取得
@@ -222,7 +214,6 @@ EndTest:
         Loop Until (DoAuto = 0) Or (timeGetTime() - tim >= wait_time)
         'ユーザが停止ボタンを押した場合Falseを返す
         WaitTime = DoAuto
-        Exit Function
     End Function
 
     '--- 列車が投入されているか確認する動作 ---------------------------------
@@ -264,7 +255,7 @@ EndTest:
     '-------------------------------------------------------------------------
     Private Function CheckTrainLoop(ByVal loop_count) As Boolean
         CheckTrainLoop = True
-        Dim len_one_loop As Integer
+        Dim target_len As Integer
         Dim tx As Short
         Dim ty As Short
         Dim cur_len As Integer
@@ -274,7 +265,7 @@ EndTest:
         Dim ret As Short
         ' loop_count is untyped, so it is converted at run time. With 3, the target is 1080
         ' degrees.
-        len_one_loop = loop_count * 360 '必要な角度を算出
+        target_len = loop_count * 360 '必要な角度を算出
         ret = GetTrainPosition(tx, ty, tlc, ta) '座標取得
         ' If the first read fails, the function returns False at once without waiting.
         If ret = 0 Then
@@ -289,7 +280,7 @@ EndTest:
                     new_len = new_len * 360 + ta
                     ' The check is strictly greater, so starting at 810 with a 1080 target ends
                     ' once the value reaches 1891.
-                    If (new_len - cur_len) > len_one_loop Then '必要な角度進んだら終了
+                    If (new_len - cur_len) > target_len Then '必要な角度進んだら終了
                         Exit Function
                     End If
                 End If
