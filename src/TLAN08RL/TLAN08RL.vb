@@ -55,13 +55,11 @@ Class TLAN08RL
 
         'connect to tcp socket
         sock.Blocking = False
-        Dim res As Integer
         Try
             ' A non-blocking Connect throws at once while the connection is still in progress.
             ' Poll below waits up to 3,000,000 µs, which is 3 s, for it to finish.
             sock.Connect(endpoint)
         Catch e As SocketException
-            res = e.ErrorCode
         End Try
         'polling for connect to tcp socket
         If Not (sock.Poll(3000000, SelectMode.SelectWrite)) Then
@@ -125,10 +123,9 @@ Class TLAN08RL
             Try
                 rcvSize = sock.Receive(rcvBytes)
             Catch e As SocketException
-                Dim res As Integer = e.ErrorCode
-                ' With the socket non-blocking, a Receive with no data pending raises 10035. The
+                ' With the socket non-blocking, a Receive with no data pending raises WouldBlock. The
                 ' loop skips it and keeps polling.
-                If res <> 10035 Then 'It isn't WSAEWOULDBLOCK.
+                If e.SocketErrorCode <> SocketError.WouldBlock Then
                     MsgBox("Error - Socket.Receive() at EtherComMethod", , "error")
                     err = 1
                     Exit While
